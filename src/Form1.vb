@@ -1,0 +1,515 @@
+Imports System.IO
+Imports system.Threading
+
+Public Class Form1
+
+
+    Public Shared DistributorSite As String = "CNET"
+    Public Shared test = 0
+    Shared showcalc As Boolean = False
+    Shared timer_count As Integer = 0
+    Shared timer_sec As Integer = 0
+    Shared filetodownload As String = ""
+    Public Shared selectedlanguage As String = ""
+    Public Shared selectedlanguageid As String = ""
+    Public Shared GuideUrl As String = ""
+
+    Public Shared DownloadCounter_Of As String = ""
+    Public Shared DownloadCounter_Downloaded As String = ""
+    Public Shared DownloadCounter_Minutes As String = ""
+    Public Shared DownloadCounter_Seconds As String = ""
+    Public Shared DestinationPathIsEmpty As String = ""
+    Public Shared DestinationPathDoesNotExists As String = ""
+    Public Shared FileDownloadComplete As String = ""
+    Public Shared DownloadFailed As String = ""
+    Public Shared ValidateExit As String = ""
+    Public Shared CompleteDownloadCaption As String = ""
+    Public Shared CompleteDownloadTextBox As String = ""
+    Public Shared CompleteDownloadRunButton As String = ""
+    Public Shared CompleteDownloadBrowseFolderButton As String = ""
+    Public Shared CompleteDownloadCloseButton As String = ""
+    Public Shared ToolTipCompleteScreenRunButton As String = ""
+    Public Shared ToolTipCompleteScreenBrowseFolderButton As String = ""
+    Public Shared ToolTipCompleteScreenCloseButton As String = ""
+    Public Shared ErrorMessagePleaseCheckYourInternetConnection As String = ""
+    Public Shared ErrorMessageFileIsInUse As String = ""
+    Public Shared ErrorMessageFileExists As String = ""
+    Public Shared ErrorMessageNoWriteAccess As String = ""
+    Public Shared oldvalue As Integer = 0
+    Public Shared ButtonDownloadEnabled As String = ""
+    Public Shared ButtonDownloadDisabled As String = ""
+    Public Shared ButtonDownloadHover As String = ""
+    Public Shared clo As Boolean = False
+    Public Shared err As Boolean = False
+    Public Shared filelocation = System.Environment.GetFolderPath(Environment.SpecialFolder.InternetCache)
+    Public Sub closehandler() Handles Me.FormClosed
+
+        If clo = False Then
+            webdownloader.filedone = True
+            If (start_thread_download.IsAlive) Then
+                start_thread_download.Abort()
+            End If
+            clo = True
+            Try
+                If (Not ProgressBar.Value = 0) And IO.File.Exists(filelocation + GetFileNameFromURL(filetodownload).ToString) And Not (FileInUse(filelocation + GetFileNameFromURL(filetodownload).ToString)) Then
+                    Process.Start(filelocation + GetFileNameFromURL(filetodownload).ToString)
+                End If
+            Catch ex As Exception
+            End Try
+            Application.Exit()
+        End If
+
+    End Sub
+
+    Public Function FileInUse(ByVal sFile As String) As Boolean
+
+        If System.IO.File.Exists(sFile) Then
+
+            Try
+
+                ' Open the file it check if it is in use
+
+                Dim ff As Short = FreeFile()
+                
+                FileOpen(ff, sFile, OpenMode.Binary, OpenAccess.ReadWrite, OpenShare.LockReadWrite)
+
+                FileClose(ff)
+
+                Return False
+            Catch
+                Return True
+            End Try
+
+        Else
+
+            Return False
+
+        End If
+    End Function
+
+    Private WithEvents _Downloader As webdownloader
+    Public Sub placepictures()
+
+        picture_top.BackgroundImage = My.Resources.topbarasoneimage
+        picture_center.BackgroundImage = My.Resources.center
+        picture_bottom.BackgroundImage = My.Resources.bottombar
+        geturlpic()
+
+    End Sub
+    Public Sub loadtexts(ByVal id)
+
+        Dim akt As New WebServiceSoapClient.WebService
+
+        DownloadCounter_Of = akt.GetTexts(id).DownloadCounter_Of
+        DownloadCounter_Downloaded = akt.GetTexts(id).DownloadCounter_Downloaded
+        DownloadCounter_Minutes = akt.GetTexts(id).DownloadCounter_Minutes
+        DownloadCounter_Seconds = akt.GetTexts(id).DownloadCounter_Seconds
+        DestinationPathIsEmpty = akt.GetTexts(id).DestinationPathIsEmpty
+        DestinationPathDoesNotExists = akt.GetTexts(id).DestinationPathDoesNotExists
+        FileDownloadComplete = akt.GetTexts(id).FileDownloadComplete
+        DownloadFailed = akt.GetTexts(id).DownloadFailed
+        ValidateExit = akt.GetTexts(id).ValidateExit
+        ErrorMessagePleaseCheckYourInternetConnection = akt.GetTexts(id).ErrorMessagePleaseCheckYourInternetConnection
+        ErrorMessageFileIsInUse = akt.GetTexts(id).ErrorMessageFileIsInUse
+        ErrorMessageFileExists = akt.GetTexts(id).ErrorMessageFileExists
+        ErrorMessageNoWriteAccess = akt.GetTexts(id).ErrorMessageNoWriteAccess
+        Dim toolTip1 As New ToolTip()
+
+        ' Set up the delays for the ToolTip.
+        toolTip1.AutoPopDelay = 5000
+        toolTip1.InitialDelay = 1000
+        toolTip1.ReshowDelay = 500
+        ' Force the ToolTip text to be displayed whether or not the form is active.
+        toolTip1.ShowAlways = True
+
+        ' Set up the ToolTip text for the buttons and the progress bar.
+        toolTip1.SetToolTip(Me.btn_download, akt.GetTexts(id).ToolTipMainScreenDownloadButton)
+        toolTip1.SetToolTip(Me.btn_cancel, akt.GetTexts(id).ToolTipMainScreenCancelButton)
+
+        toolTip1.SetToolTip(Me.ProgressBar, akt.GetTexts(id).ToolTipMainScreenProgressbar)
+
+    End Sub
+
+    Public Sub geturlpic()
+
+        Dim percent As Integer
+
+        Dim akt As New WebServiceSoapClient.WebService
+
+        percent = 5
+
+        For Each vl In akt.GetTotalLanguage
+            If vl.Language = selectedlanguage Then
+                LoadImageFromUrl(vl.ImagePath, picture_center)
+
+                selectedlanguageid = vl.Id
+
+                GuideUrl = vl.GuideUrl
+
+                ButtonDownloadEnabled = vl.ButtonDownloadEnabled
+                ButtonDownloadDisabled = vl.ButtonDownloadDisabled
+                ButtonDownloadHover = vl.ButtonDownloadHover
+
+                btn_download.Image = LoadImageFromUrlbinaryreturn(ButtonDownloadEnabled)
+                loadtexts(vl.Id)
+
+                getfiletodownload(vl.Id)
+
+                dolog(vl.Id)
+            End If
+
+        Next
+
+    End Sub
+
+    Public Sub dolog(ByVal id)
+
+        Dim akt As New WebServiceSoapClient.WebService
+
+        akt.SetLog(DistributorSite.ToString, id, filetodownload.ToString, System.Globalization.RegionInfo.CurrentRegion.ToString)
+
+    End Sub
+
+    Private Function IsConnectionAvailable(ByVal c) As Boolean
+
+        Dim webreq As System.Net.WebRequest
+
+        Dim url As New System.Uri("http://www.google.com/")
+
+        webreq = System.Net.WebRequest.Create(url)
+        Dim webresp As System.Net.WebResponse
+        Try
+
+            webresp = webreq.GetResponse()
+            webresp.Close()
+            webreq = Nothing
+            Return True
+
+        Catch ex As Exception
+            webreq = Nothing
+
+            MsgBox(ErrorMessagePleaseCheckYourInternetConnection)
+
+            If (c = 1) Then
+                Return False
+            End If
+            Application.Exit()
+            Return False
+        End Try
+
+    End Function
+
+    Public Sub getfiletodownload(ByVal ID)
+
+        Dim akt As New WebServiceSoapClient.WebService
+
+        Dim usselectarray = akt.GetFiles(ID).USSelectArray
+        If (usselectarray.Contains(System.Globalization.RegionInfo.CurrentRegion.ToString)) Then
+
+            filetodownload = akt.GetFiles(ID).USfile.ToString
+        Else
+            filetodownload = akt.GetFiles(ID).EMEAfile.ToString
+        End If
+    End Sub
+
+    Public Shared Sub Main()
+        Application.EnableVisualStyles()
+        Application.DoEvents()
+        Application.Run(New Form1)
+        Application.Exit()
+    End Sub
+    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Console.WriteLine(System.Environment.GetFolderPath(Environment.SpecialFolder.InternetCache))
+
+        Me.Icon = My.Resources.milestoneasicon()
+        IsConnectionAvailable(0)
+        lblprogress.Text = ""
+        lbltime.Text = ""
+        lbltime.Visible = False
+        placepictures()
+
+    End Sub
+
+    Dim start_thread_download As New System.Threading.Thread(AddressOf thread_download)
+
+    Public Sub thread_download()
+
+        _Downloader = New webdownloader
+        completeform.completefile = (filelocation + GetFileNameFromURL(filetodownload).ToString)
+        completeform.completepath = filelocation
+        _Downloader.DownloadFileWithProgress(filetodownload, filelocation + GetFileNameFromURL(filetodownload).ToString)
+    End Sub
+    Private Function GetFileNameFromURL(ByVal URL As String) As String
+
+        If URL.IndexOf("/"c) = -1 Then
+
+            Return String.Empty
+
+        Else
+
+            Return "\" + URL.Substring(URL.LastIndexOf("/"c) + 1)
+
+        End If
+
+    End Function
+
+    Private Sub _Downloader_FileDownloadSizeObtained(ByVal iFileSize As Long) Handles _Downloader.FileDownloadSizeObtained
+        Timer1.Start()
+        Me.ProgressBar.Value = 0
+        Me.ProgressBar.Maximum = Convert.ToInt32(iFileSize)
+    End Sub
+
+    Private Sub _Downloader_AmountDownloadedChanged(ByVal iNewProgress As Long) Handles _Downloader.AmountDownloadedChanged
+        Me.ProgressBar.Value = Convert.ToInt32(iNewProgress)
+        lblprogress.Text = webdownloader.FormatFileSize(iNewProgress) + " " + DownloadCounter_Of + " " + webdownloader.FormatFileSize(ProgressBar.Maximum) + " " + DownloadCounter_Downloaded
+        Application.DoEvents()
+
+    End Sub
+
+    Private Sub _Downloader_FileDownloadFailed(ByVal ex As System.Exception) Handles _Downloader.FileDownloadFailed
+
+        Timer1.Stop()
+        If Not ex.Message = "Thread was being aborted." And Not ex.Message = "Error creating window handle." And ex.GetHashCode = "6044116" And Not webdownloader.filedone Then
+            Try
+                MsgBox(DownloadFailed)
+                Close()
+            Catch f As Exception
+                MsgBox(f.Message)
+
+            End Try
+        Else
+            closehandler()
+        End If
+
+    End Sub
+
+    Private Sub _Downloader_FileDownloadComplete() Handles _Downloader.FileDownloadComplete
+        ProgressBar.Value = ProgressBar.Maximum
+        Timer1.Stop()
+        completeform.id = selectedlanguageid
+
+        btn_cancel.Enabled = False
+        Close()
+
+    End Sub
+
+    Private Sub Timer2_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer2.Tick
+        Me.Text = oldvalue.ToString + "<->" + ProgressBar.Value.ToString + "(" + timer_count.ToString + ")"
+        Update()
+        If (oldvalue = 0) Then
+            oldvalue = ProgressBar.Value
+        Else
+            If (oldvalue = ProgressBar.Value) Then
+                MsgBox(DownloadFailed)
+                Close()
+            Else
+                oldvalue = ProgressBar.Value
+            End If
+        End If
+    End Sub
+
+    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+
+        timer_count = timer_count + 1
+        timer_sec = ProgressBar.Value / timer_count
+        If timer_sec = 0 Then
+            Return
+        End If
+        timer_sec = ProgressBar.Maximum / timer_sec - timer_count
+        Dim tsp As TimeSpan
+
+        Dim a1 = Now
+        Dim a2 = a1.AddSeconds(timer_sec)
+        tsp = a2.Subtract(Now)
+
+        lbltime.Text = "" + DownloadCounter_Minutes + ": " + tsp.Minutes.ToString + " " + DownloadCounter_Seconds + ": " + tsp.Seconds.ToString
+
+    End Sub
+
+    Private Sub btn_download_mouseenter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_download.MouseEnter
+        If Not start_thread_download.IsAlive Then
+            btn_download.Image = LoadImageFromUrlbinaryreturn(ButtonDownloadHover)
+            btn_download.Cursor = Cursors.Hand
+
+        End If
+    End Sub
+
+    Private Sub btn_download_mouseleave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_download.MouseLeave
+        If Not start_thread_download.IsAlive Then
+            btn_download.Image = LoadImageFromUrlbinaryreturn(ButtonDownloadEnabled)
+        End If
+    End Sub
+
+
+    Public Sub LoadImageFromUrl(ByRef url As String, ByVal pb As PictureBox)
+        Dim request As System.Net.HttpWebRequest = System.Net.WebRequest.Create(url)
+        Dim response As System.Net.HttpWebResponse = request.GetResponse()
+        Dim image As System.Drawing.Image = System.Drawing.Image.FromStream(response.GetResponseStream())
+        response.Close()
+        pb.SizeMode = PictureBoxSizeMode.StretchImage
+        pb.Image = image
+    End Sub
+
+    Public Function LoadImageFromUrlbinaryreturn(ByRef url As String)
+        If err = False Then
+            Try
+                Dim request As System.Net.HttpWebRequest = System.Net.WebRequest.Create(url)
+                Dim response As System.Net.HttpWebResponse = request.GetResponse()
+                Dim image As System.Drawing.Image = System.Drawing.Image.FromStream(response.GetResponseStream())
+                response.Close()
+                Return image
+            Catch ex As Exception
+                err = True
+
+                MsgBox(ErrorMessagePleaseCheckYourInternetConnection)
+
+
+                Application.Exit()
+                Return Nothing
+            End Try
+
+        End If
+
+        Return Nothing
+
+    End Function
+
+    Private Sub btn_download_mouseclick(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_download.MouseClick
+
+        If verifywriteaccess(filelocation) = True And Not start_thread_download.IsAlive And checkpath() = "" And IsConnectionAvailable(1) And Not FileInUse(filelocation + GetFileNameFromURL(filetodownload).ToString) Then
+            If IO.File.Exists(filelocation + GetFileNameFromURL(filetodownload).ToString) Then
+                IO.File.Delete(filelocation + GetFileNameFromURL(filetodownload).ToString)
+            End If
+            btn_download.Image = LoadImageFromUrlbinaryreturn(ButtonDownloadDisabled)
+            btn_download.Enabled = False
+            btn_download.Update()
+            start_thread_download.Start()
+
+            If Not test = 1 Then
+                openguide()
+            End If
+
+        Else
+
+
+            Dim check As Boolean = False
+
+            If (Not IsConnectionAvailable(1)) Then
+                Application.Exit()
+            End If
+
+            If (Not check And FileInUse(filelocation + GetFileNameFromURL(filetodownload).ToString)) Then
+                MsgBox(ErrorMessageFileIsInUse)
+                check = True
+            End If
+            If Not check And IO.File.Exists(filelocation + GetFileNameFromURL(filetodownload).ToString) Then
+                MsgBox(ErrorMessageFileExists)
+                check = True
+            End If
+
+            If Not check And checkpath() = "" And verifywriteaccess(filelocation) = False Then
+                MsgBox(ErrorMessageNoWriteAccess)
+                check = True
+            End If
+            If Not check And Not checkpath() = "" Then
+                MsgBox(checkpath())
+                check = True
+
+            End If
+
+
+        End If
+    End Sub
+
+    Public Function verifywriteaccess(ByVal d)
+        Try
+            If (File.Exists(d & "\test.txt")) Then
+                File.Delete(d & "\test.txt")
+
+
+            End If
+            Dim sw As New StreamWriter(File.Open(d & "\test.txt", FileMode.Create))
+            sw.WriteLine("")
+            sw.Flush()
+            sw.Dispose()
+            sw.Close()
+            sw = Nothing
+            File.Delete(d & "\test.txt")
+
+            Return True
+        Catch ex As Exception
+
+            Return False
+        End Try
+
+
+    End Function
+
+    Function checkpath()
+
+        If filelocation = "" Then
+            Return DestinationPathIsEmpty
+        ElseIf Not Directory.Exists(filelocation) And filelocation <> "" Then
+            Return DestinationPathDoesNotExists
+        Else
+            Return ""
+        End If
+
+    End Function
+
+    Private Sub btn_cancel_mouseclick(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_cancel.MouseClick
+
+        If Not ProgressBar.Value = 0 Then
+            If functionvalidateexit() Then
+                closehandler()
+                webdownloader.filedone = True
+            End If
+        Else
+            closehandler()
+        End If
+
+    End Sub
+
+    Private Sub btn_browse_mouseclick(ByVal sender As Object, ByVal e As System.EventArgs)
+
+        Dim result As DialogResult = FolderBrowserDialog1.ShowDialog()
+
+        If result = Windows.Forms.DialogResult.OK Then
+            filelocation = FolderBrowserDialog1.SelectedPath
+
+        End If
+
+    End Sub
+
+    Private Sub btn_cancel_mouseenter(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_cancel.MouseEnter
+        btn_cancel.Image = My.Resources.Preloaderbutton_QUIT_mouseover_X
+
+        btn_cancel.Cursor = Cursors.Hand
+
+    End Sub
+    Private Sub btn_cancel_mouseleave(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_cancel.MouseLeave
+        btn_cancel.Image = My.Resources.Preloaderbutton_QUIT_normalstate_X
+
+    End Sub
+    Private Sub openguide()
+
+        If Not GuideUrl.Length = 0 Then
+            Try
+                System.Diagnostics.Process.Start(GuideUrl)
+            Catch ex As Exception
+            End Try
+        End If
+
+    End Sub
+
+    Private Function functionvalidateexit()
+        Dim result As MsgBoxResult = MsgBox(ValidateExit, MsgBoxStyle.OkCancel)
+
+        If result = MsgBoxResult.Ok Then
+            Return True
+        Else
+            Return False
+
+        End If
+    End Function
+End Class

@@ -1,0 +1,79 @@
+Imports System.IO.Path
+Imports System.Drawing.Color
+Public Class preload
+
+    Private Shared installerlanguage As String = ""
+    Public Shared GetProcesses As System.Diagnostics.Process()()
+    Private Property appProc As System.Diagnostics.Process()
+
+    Private Sub Preload_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Me.Icon = My.Resources.torridex
+        Form.CheckForIllegalCrossThreadCalls = False
+        Dim currentProcName As String = Process.GetCurrentProcess.ProcessName
+        Dim appProc() As Process = System.Diagnostics.Process.GetProcessesByName(currentProcName)
+        ' The current process has the same name, so a count above one means another copy is
+        ' already running.
+        If appProc.Length > 1 Then
+            MessageBox.Show(("Another Instance of Fabrikam Internet Download Manager is already running"), "Multiple Instances Forbidden", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Application.Exit()
+        Else
+            Dim frm As New SplashScreen1
+            frm.Show() ' If you wanted to use this as an actual splash form while your application loads, you wouldnt simply use Form.Show, rather, do your loading here.
+            loadlanguages()
+            ' The wait screen stays up until the service calls above return.
+            frm.Close()
+        End If
+    End Sub
+    Public Sub loadlanguages()
+        Try
+            Dim ws As New WebServiceSoapClient.WebService
+            ' Any service version other than 1.0 shows the service's message and ends the
+            ' application.
+            If ws.GetVersion() <> 1.0 Then oldversion(ws.GetVersionMessage)
+            Dim x As Integer = 5
+            Dim ID As WebServiceSoapClient.LanguageData
+            For Each ID In ws.GetTotalLanguage()
+                Dim rdbButtons As New RadioButton
+                ' The first button starts checked and sets the selected language, so a choice
+                ' exists even if the user never clicks.
+                If x = 5 Then rdbButtons.Checked = True : Form1.selectedlanguage = ID.Language
+                rdbButtons.Location = New Point(5, x)
+                rdbButtons.AutoSize = True
+                rdbButtons.Text = ID.Language
+                AddHandler rdbButtons.CheckedChanged, AddressOf cl
+                Me.Panel1.Controls.Add(rdbButtons)
+                ' Buttons are stacked 25 pixels apart: 5, 30, 55, and so on.
+                x = x + 25
+            Next
+            Me.Visible = True
+            Me.Panel1.Visible = True
+
+        Catch ex As Exception
+            ' Any failure here is reported as a connection problem and ends the application.
+            MsgBox("Please check your Internet connection.")
+            Application.Exit()
+        End Try
+    End Sub
+    Public Sub oldversion(ByVal str)
+        MsgBox(str)
+        Application.Exit()
+    End Sub
+    Public Sub onclose() Handles MyBase.FormClosing
+        If DialogResult <> Windows.Forms.DialogResult.OK Then Application.Exit()
+    End Sub
+    Public Sub cl(ByVal sender As Object, ByVal e As System.EventArgs) Handles Panel1.Click
+        installerlanguage = sender.text
+        Form1.selectedlanguage = sender.text
+    End Sub
+    Private Sub preload_yes_mouseclick(ByVal sender As Object, ByVal e As System.EventArgs) Handles preload_yes.MouseClick
+        Me.preload_yes.Update()
+        ' Setting OK keeps onclose from ending the application when this form closes later.
+        Me.DialogResult = Windows.Forms.DialogResult.OK
+        Form1.Show()
+        Me.Hide()
+    End Sub
+    Private Sub preload_no_mouseclick(ByVal sender As Object, ByVal e As System.EventArgs) Handles preload_no.MouseClick
+        Application.Exit()
+
+    End Sub
+End Class
