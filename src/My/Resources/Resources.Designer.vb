@@ -77,6 +77,16 @@ Namespace My.Resources
         End Property
         
         '''<summary>
+        '''  Looks up a localized resource of type System.Drawing.Icon similar to (Icon).
+        '''</summary>
+        Friend ReadOnly Property milestoneasicon() As System.Drawing.Icon
+            Get
+                Dim obj As Object = ResourceManager.GetObject("milestoneasicon", resourceCulture)
+                Return CType(obj,System.Drawing.Icon)
+            End Get
+        End Property
+        
+        '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
         Friend ReadOnly Property PleaseWAIT_screenNEW_DIfferent_languages() As System.Drawing.Bitmap
