@@ -41,7 +41,7 @@ Public Class Form1
     Public Shared ButtonDownloadHover As String = ""
     Public Shared clo As Boolean = False
     Public Shared err As Boolean = False
-    Public Shared filelocation = System.Environment.GetFolderPath(Environment.SpecialFolder.InternetCache)
+    Public Shared filelocation = If(System.Environment.GetFolderPath(Environment.SpecialFolder.InternetCache) = "", IO.Path.GetTempPath(), System.Environment.GetFolderPath(Environment.SpecialFolder.InternetCache))
     Public Sub closehandler() Handles Me.FormClosed
 
         If clo = False Then
@@ -227,6 +227,8 @@ Public Class Form1
         lbltime.Text = ""
         lbltime.Visible = False
         placepictures()
+        btn_download.BringToFront()
+        btn_cancel.BringToFront()
 
     End Sub
 
@@ -289,6 +291,7 @@ Public Class Form1
         completeform.id = selectedlanguageid
 
         btn_cancel.Enabled = False
+        completeform.ShowDialog()
         Close()
 
     End Sub

@@ -19,6 +19,7 @@ Public Class preload
         Else
             Dim frm As New SplashScreen1
             frm.Show() ' If you wanted to use this as an actual splash form while your application loads, you wouldnt simply use Form.Show, rather, do your loading here.
+            Application.DoEvents() ' Lets the wait screen paint before the service calls below block this thread.
             loadlanguages()
             ' The wait screen stays up until the service calls above return.
             frm.Close()
