@@ -59,8 +59,9 @@ Public Class preload
         MsgBox(str)
         Application.Exit()
     End Sub
-    Public Sub onclose() Handles MyBase.FormClosing
-        If DialogResult <> Windows.Forms.DialogResult.OK Then Application.Exit()
+    Public Sub onclose(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles MyBase.FormClosing
+        ' A closing that Application.Exit itself started does not call it again.
+        If DialogResult <> Windows.Forms.DialogResult.OK AndAlso e.CloseReason <> CloseReason.ApplicationExitCall Then Application.Exit()
     End Sub
     Public Sub cl(ByVal sender As Object, ByVal e As System.EventArgs) Handles Panel1.Click
         installerlanguage = sender.text

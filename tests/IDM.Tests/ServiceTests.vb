@@ -62,6 +62,17 @@ Public Class ServiceTests
     End Sub
 
     <Fact>
+    Public Sub LanguageDialogCancelEndsWithoutRecursing()
+        Stand.OnWindowThread(
+            Sub()
+                Dim dialog As New preload
+                dialog.Show()
+                Stand.Raise(dialog, "preload_no_mouseclick")
+                Assert.True(dialog.IsDisposed)
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub LanguageDialogWithoutConnectionSaysSo()
         Stand.OnWindowThread(
             Sub()
