@@ -117,7 +117,7 @@ Public Module ServiceStub
     End Function
 
     Private Sub Send(ByVal stream As NetworkStream, ByVal status As String, ByVal type As String, ByVal bytes() As Byte, ByVal msPerKB As Integer)
-        Write(stream, "HTTP/1.1 " & status & vbCrLf & "Content-Type: " & type & vbCrLf & "Content-Length: " & bytes.Length & vbCrLf & "Connection: close" & vbCrLf & vbCrLf)
+        Write(stream, "HTTP/1.1 " & status & vbCrLf & "Content-Type: " & type & vbCrLf & "Content-Length: " & bytes.Length & vbCrLf & "Connection: close" & vbCrLf & "Proxy-Connection: close" & vbCrLf & vbCrLf)
         For offset As Integer = 0 To bytes.Length - 1 Step 1024
             If offset > 0 Then Threading.Thread.Sleep(msPerKB)
             stream.Write(bytes, offset, Math.Min(1024, bytes.Length - offset))
