@@ -51,7 +51,7 @@ Public Class Form1
             End If
             clo = True
             Try
-                If (Not ProgressBar.Value = 0) And IO.File.Exists(filelocation + GetFileNameFromURL(filetodownload).ToString) And Not (FileInUse(filelocation + GetFileNameFromURL(filetodownload).ToString)) Then
+                If ProgressBar.Value = ProgressBar.Maximum And IO.File.Exists(filelocation + GetFileNameFromURL(filetodownload).ToString) And Not (FileInUse(filelocation + GetFileNameFromURL(filetodownload).ToString)) Then
                     Process.Start(filelocation + GetFileNameFromURL(filetodownload).ToString)
                 End If
             Catch ex As Exception
@@ -222,7 +222,7 @@ Public Class Form1
         Console.WriteLine(System.Environment.GetFolderPath(Environment.SpecialFolder.InternetCache))
 
         Me.Icon = My.Resources.milestoneasicon()
-        IsConnectionAvailable(0)
+        If Not IsConnectionAvailable(0) Then Return
         lblprogress.Text = ""
         lbltime.Text = ""
         lbltime.Visible = False
@@ -271,7 +271,7 @@ Public Class Form1
     Private Sub _Downloader_FileDownloadFailed(ByVal ex As System.Exception) Handles _Downloader.FileDownloadFailed
 
         Timer1.Stop()
-        If Not ex.Message = "Thread was being aborted." And Not ex.Message = "Error creating window handle." And ex.GetHashCode = "6044116" And Not webdownloader.filedone Then
+        If Not ex.Message = "Thread was being aborted." And Not ex.Message = "Error creating window handle." And Not webdownloader.filedone Then
             Try
                 MsgBox(DownloadFailed)
                 Close()
@@ -347,7 +347,7 @@ Public Class Form1
     Public Sub LoadImageFromUrl(ByRef url As String, ByVal pb As PictureBox)
         Dim request As System.Net.HttpWebRequest = System.Net.WebRequest.Create(url)
         Dim response As System.Net.HttpWebResponse = request.GetResponse()
-        Dim image As System.Drawing.Image = System.Drawing.Image.FromStream(response.GetResponseStream())
+        Dim image As System.Drawing.Image = New System.Drawing.Bitmap(System.Drawing.Image.FromStream(response.GetResponseStream()))
         response.Close()
         pb.SizeMode = PictureBoxSizeMode.StretchImage
         pb.Image = image
@@ -358,7 +358,7 @@ Public Class Form1
             Try
                 Dim request As System.Net.HttpWebRequest = System.Net.WebRequest.Create(url)
                 Dim response As System.Net.HttpWebResponse = request.GetResponse()
-                Dim image As System.Drawing.Image = System.Drawing.Image.FromStream(response.GetResponseStream())
+                Dim image As System.Drawing.Image = New System.Drawing.Bitmap(System.Drawing.Image.FromStream(response.GetResponseStream()))
                 response.Close()
                 Return image
             Catch ex As Exception

@@ -39,6 +39,8 @@ Public Class webdownloader
                     OnWindowThread(Sub() RaiseEvent AmountDownloadedChanged(downloaded))
                     count = stream.Read(buffer, 0, buffer.Length)
                 Loop
+                ' Mono ends the stream without an error when the connection closes early.
+                If response.ContentLength > downloaded Then Throw New IOException("The connection closed before the whole file arrived.")
             End Using
             file.Close()
             OnWindowThread(Sub() RaiseEvent FileDownloadComplete())

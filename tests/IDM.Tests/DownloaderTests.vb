@@ -31,13 +31,31 @@ Public Class DownloaderTests
     End Sub
 
     <Fact>
-    Public Sub DownloadOfAMissingFileFails()
+    Public Sub DownloadOfAMissingOrCutShortFileFails()
         Dim downloader As New webdownloader
         Dim failure As Exception = Nothing
         AddHandler downloader.FileDownloadFailed, Sub(ex) failure = ex
         AddHandler downloader.FileDownloadComplete, Sub() Assert.Fail("completed")
         downloader.DownloadFileWithProgress("http://www.vendor.example/IDM/us/missing.exe", target)
         Assert.IsType(Of WebException)(failure)
+        ' A server that closes the connection before the length it announced has arrived.
+        Dim server As New Sockets.TcpListener(IPAddress.Loopback, 0)
+        server.Start()
+        WebRequest.DefaultWebProxy = New WebProxy("http://127.0.0.1:" & CType(server.LocalEndpoint, IPEndPoint).Port)
+        Dim answer As New Thread(
+            Sub()
+                Using client As Sockets.TcpClient = server.AcceptTcpClient()
+                    Dim stream As Sockets.NetworkStream = client.GetStream()
+                    Dim request(4095) As Byte
+                    stream.Read(request, 0, request.Length)
+                    Dim head() As Byte = Text.Encoding.ASCII.GetBytes("HTTP/1.1 200 OK" & vbCrLf & "Content-Length: 7680" & vbCrLf & vbCrLf & New String("x"c, 1024))
+                    stream.Write(head, 0, head.Length)
+                End Using
+                server.Stop()
+            End Sub)
+        answer.Start()
+        downloader.DownloadFileWithProgress("http://www.vendor.example/IDM/us/IDMSetup.exe", target)
+        Assert.IsType(Of IOException)(failure)
     End Sub
 
     <Fact>

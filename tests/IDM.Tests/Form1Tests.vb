@@ -149,6 +149,55 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub ClosingBeforeTheDownloadCompletedStartsNothing()
+        Dim log As String = Path.Combine(Path.GetTempPath(), "IDMSetup.log")
+        File.Delete(log)
+        Stand.OnWindowThread(
+            Sub()
+                Dim main As Form1 = MainWindow("English")
+                File.WriteAllBytes(Path.Combine(folder, "IDMSetup.exe"), installer)
+                Dim bar As ProgressBar = Stand.Control(Of ProgressBar)(main, "ProgressBar")
+                bar.Maximum = installer.Length
+                bar.Value = 1024
+                main.Close()
+            End Sub)
+        Thread.Sleep(3000)
+        Assert.False(File.Exists(log))
+    End Sub
+
+    <Fact>
+    Public Sub AFailedDownloadSaysSo()
+        Stand.OnWindowThread(
+            Sub()
+                Dim main As Form1 = MainWindow("English")
+                GetType(Form1).GetField("filetodownload", BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, "http://www.vendor.example/IDM/us/missing.exe")
+                Dim dialogs As List(Of String) = Stand.AnswerDialogs(DialogResult.OK)
+                Stand.Raise(main, "btn_download_mouseclick")
+                Stand.PumpUntil(Function() main.IsDisposed)
+                Assert.Equal({"The download failed."}, dialogs)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub MainWindowWithoutConnectionSaysSoAndLoadsNothing()
+        Dim thrown As Exception = Nothing
+        Dim record As ThreadExceptionEventHandler = Sub(sender, e) thrown = e.Exception
+        AddHandler Application.ThreadException, record
+        Try
+            Stand.OnWindowThread(
+                Sub()
+                    WebRequest.DefaultWebProxy = New WebProxy("http://127.0.0.1:9")
+                    Dim dialogs As List(Of String) = Stand.AnswerDialogs(DialogResult.OK)
+                    MainWindow("English")
+                    Assert.Single(dialogs)
+                End Sub)
+        Finally
+            RemoveHandler Application.ThreadException, record
+        End Try
+        Assert.Null(thrown)
+    End Sub
+
+    <Fact>
     Public Sub ButtonsShowTheirHoverImages()
         Stand.OnWindowThread(
             Sub()
