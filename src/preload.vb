@@ -30,7 +30,7 @@ Public Class preload
             Dim ws As New WebServiceSoapClient.WebService
             ' Any service version other than 1.0 shows the service's message and ends the
             ' application.
-            If ws.GetVersion() <> 1.0 Then oldversion(ws.GetVersionMessage)
+            If ws.GetVersion() <> 1.0 Then oldversion(ws.GetVersionMessage) : Return
             Dim x As Integer = 5
             Dim ID As WebServiceSoapClient.LanguageData
             For Each ID In ws.GetTotalLanguage()
@@ -64,17 +64,19 @@ Public Class preload
         If DialogResult <> Windows.Forms.DialogResult.OK AndAlso e.CloseReason <> CloseReason.ApplicationExitCall Then Application.Exit()
     End Sub
     Public Sub cl(ByVal sender As Object, ByVal e As System.EventArgs) Handles Panel1.Click
+        ' A click on the panel itself, beside the buttons, chooses nothing.
+        If sender Is Panel1 Then Return
         installerlanguage = sender.text
         Form1.selectedlanguage = sender.text
     End Sub
-    Private Sub preload_yes_mouseclick(ByVal sender As Object, ByVal e As System.EventArgs) Handles preload_yes.MouseClick
+    Private Sub preload_yes_mouseclick(ByVal sender As Object, ByVal e As System.EventArgs) Handles preload_yes.Click
         Me.preload_yes.Update()
         ' Setting OK keeps onclose from ending the application when this form closes later.
         Me.DialogResult = Windows.Forms.DialogResult.OK
         Form1.Show()
         Me.Hide()
     End Sub
-    Private Sub preload_no_mouseclick(ByVal sender As Object, ByVal e As System.EventArgs) Handles preload_no.MouseClick
+    Private Sub preload_no_mouseclick(ByVal sender As Object, ByVal e As System.EventArgs) Handles preload_no.Click
         Application.Exit()
 
     End Sub

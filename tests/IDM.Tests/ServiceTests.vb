@@ -43,6 +43,8 @@ Public Class ServiceTests
                 Assert.Equal("English", Form1.selectedlanguage)
                 buttons(1).Checked = True
                 Assert.Equal("Deutsch", Form1.selectedlanguage)
+                dialog.cl(Stand.Control(Of Panel)(dialog, "Panel1"), EventArgs.Empty)
+                Assert.Equal("Deutsch", Form1.selectedlanguage)
             End Sub)
     End Sub
 
