@@ -9,7 +9,7 @@ Public Class completeform
 
     Private Sub completeform_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Icon = My.Resources.milestoneasicon
-        Dim t As New ToolTip()
+        Dim t As New ToolTip(components)
         t.AutoPopDelay = 5000
         t.InitialDelay = 1000
         t.ReshowDelay = 500
@@ -30,22 +30,19 @@ Public Class completeform
 
     End Sub
 
-    ''' <summary>
-    ''' Bound to MouseClick, not Click, so pressing the button from the keyboard does not raise it.
-    ''' </summary>
-    Private Sub btn_run_click() Handles btn_run.MouseClick
+    Private Sub btn_run_click() Handles btn_run.Click
         ' Opens the file with its associated program; the dialog closes only if this call returns
         ' without throwing.
         System.Diagnostics.Process.Start(completefile)
         Me.Close()
     End Sub
 
-    Private Sub btn_openfolder_click() Handles btn_openfolder.MouseClick
+    Private Sub btn_openfolder_click() Handles btn_openfolder.Click
         System.Diagnostics.Process.Start(completepath)
         Me.Close()
     End Sub
 
-    Private Sub btn_close_click() Handles btn_close.MouseClick
+    Private Sub btn_close_click() Handles btn_close.Click
         Me.Close()
     End Sub
     Private Sub selfclose() Handles MyBase.FormClosed
