@@ -14,7 +14,7 @@ Public Class preload
         ' The current process has the same name, so a count above one means another copy is
         ' already running.
         If appProc.Length > 1 Then
-            MessageBox.Show(("Another Instance of Fabrikam Internet Download Manager is already running"), "Multiple Instances Forbidden", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show("Another Instance of Fabrikam Internet Download Manager is already running", "Multiple Instances Forbidden", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Application.Exit()
         Else
             Dim frm As New SplashScreen1
@@ -31,20 +31,20 @@ Public Class preload
             ' Any service version other than 1.0 shows the service's message and ends the
             ' application.
             If ws.GetVersion() <> 1.0 Then oldversion(ws.GetVersionMessage) : Return
-            Dim x As Integer = 5
-            Dim ID As WebServiceSoapClient.LanguageData
-            For Each ID In ws.GetTotalLanguage()
-                Dim rdbButtons As New RadioButton
+            Dim y As Integer = 5
+            Dim language As WebServiceSoapClient.LanguageData
+            For Each language In ws.GetTotalLanguage()
+                Dim rdbButton As New RadioButton
                 ' The first button starts checked and sets the selected language, so a choice
                 ' exists even if the user never clicks.
-                If x = 5 Then rdbButtons.Checked = True : Form1.selectedlanguage = ID.Language
-                rdbButtons.Location = New Point(5, x)
-                rdbButtons.AutoSize = True
-                rdbButtons.Text = ID.Language
-                AddHandler rdbButtons.CheckedChanged, AddressOf cl
-                Me.Panel1.Controls.Add(rdbButtons)
+                If y = 5 Then rdbButton.Checked = True : Form1.selectedlanguage = language.Language
+                rdbButton.Location = New Point(5, y)
+                rdbButton.AutoSize = True
+                rdbButton.Text = language.Language
+                AddHandler rdbButton.CheckedChanged, AddressOf chooselanguage
+                Me.Panel1.Controls.Add(rdbButton)
                 ' Buttons are stacked 25 pixels apart: 5, 30, 55, and so on.
-                x = x + 25
+                y = y + 25
             Next
             Me.Visible = True
             Me.Panel1.Visible = True
@@ -63,20 +63,20 @@ Public Class preload
         ' A closing that Application.Exit itself started does not call it again.
         If DialogResult <> Windows.Forms.DialogResult.OK AndAlso e.CloseReason <> CloseReason.ApplicationExitCall Then Application.Exit()
     End Sub
-    Public Sub cl(ByVal sender As Object, ByVal e As System.EventArgs) Handles Panel1.Click
+    Public Sub chooselanguage(ByVal sender As Object, ByVal e As System.EventArgs) Handles Panel1.Click
         ' A click on the panel itself, beside the buttons, chooses nothing.
         If sender Is Panel1 Then Return
         installerlanguage = sender.text
         Form1.selectedlanguage = sender.text
     End Sub
-    Private Sub preload_yes_mouseclick(ByVal sender As Object, ByVal e As System.EventArgs) Handles preload_yes.Click
+    Private Sub preload_yes_click(ByVal sender As Object, ByVal e As System.EventArgs) Handles preload_yes.Click
         Me.preload_yes.Update()
         ' Setting OK keeps onclose from ending the application when this form closes later.
         Me.DialogResult = Windows.Forms.DialogResult.OK
         Form1.Show()
         Me.Hide()
     End Sub
-    Private Sub preload_no_mouseclick(ByVal sender As Object, ByVal e As System.EventArgs) Handles preload_no.Click
+    Private Sub preload_no_click(ByVal sender As Object, ByVal e As System.EventArgs) Handles preload_no.Click
         Application.Exit()
 
     End Sub

@@ -43,7 +43,7 @@ Public Class ServiceTests
                 Assert.Equal("English", Form1.selectedlanguage)
                 buttons(1).Checked = True
                 Assert.Equal("Deutsch", Form1.selectedlanguage)
-                dialog.cl(Stand.Control(Of Panel)(dialog, "Panel1"), EventArgs.Empty)
+                dialog.chooselanguage(Stand.Control(Of Panel)(dialog, "Panel1"), EventArgs.Empty)
                 Assert.Equal("Deutsch", Form1.selectedlanguage)
             End Sub)
     End Sub
@@ -55,7 +55,7 @@ Public Class ServiceTests
                 Dim dialog As New preload
                 dialog.Show()
                 Stand.Control(Of Panel)(dialog, "Panel1").Controls.Cast(Of RadioButton)().Last().Checked = True
-                Stand.Raise(dialog, "preload_yes_mouseclick")
+                Stand.Raise(dialog, "preload_yes_click")
                 Dim main As Form1 = Application.OpenForms.OfType(Of Form1)().Single()
                 Assert.True(main.Visible)
                 Assert.False(dialog.Visible)
@@ -69,7 +69,7 @@ Public Class ServiceTests
             Sub()
                 Dim dialog As New preload
                 dialog.Show()
-                Stand.Raise(dialog, "preload_no_mouseclick")
+                Stand.Raise(dialog, "preload_no_click")
                 Assert.True(dialog.IsDisposed)
             End Sub)
     End Sub
