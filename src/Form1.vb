@@ -39,20 +39,20 @@ Public Class Form1
     Public Shared ButtonDownloadEnabled As String = ""
     Public Shared ButtonDownloadDisabled As String = ""
     Public Shared ButtonDownloadHover As String = ""
-    Public Shared clo As Boolean = False
+    Public Shared closehandled As Boolean = False
     Public Shared err As Boolean = False
     Public Shared filelocation = If(System.Environment.GetFolderPath(Environment.SpecialFolder.InternetCache) = "", IO.Path.GetTempPath(), System.Environment.GetFolderPath(Environment.SpecialFolder.InternetCache))
     Public Sub closehandler() Handles Me.FormClosed
 
-        If clo = False Then
+        If closehandled = False Then
             webdownloader.filedone = True
             If (start_thread_download.IsAlive) Then
                 start_thread_download.Abort()
             End If
-            clo = True
+            closehandled = True
             Try
-                If ProgressBar.Value = ProgressBar.Maximum And IO.File.Exists(filelocation + GetFileNameFromURL(filetodownload).ToString) And Not (FileInUse(filelocation + GetFileNameFromURL(filetodownload).ToString)) Then
-                    Process.Start(filelocation + GetFileNameFromURL(filetodownload).ToString)
+                If ProgressBar.Value = ProgressBar.Maximum And IO.File.Exists(filelocation + GetFileNameFromURL(filetodownload)) And Not (FileInUse(filelocation + GetFileNameFromURL(filetodownload))) Then
+                    Process.Start(filelocation + GetFileNameFromURL(filetodownload))
                 End If
             Catch ex As Exception
             End Try
@@ -98,21 +98,21 @@ Public Class Form1
     End Sub
     Public Sub loadtexts(ByVal id)
 
-        Dim akt As New WebServiceSoapClient.WebService
+        Dim service As New WebServiceSoapClient.WebService
 
-        DownloadCounter_Of = akt.GetTexts(id).DownloadCounter_Of
-        DownloadCounter_Downloaded = akt.GetTexts(id).DownloadCounter_Downloaded
-        DownloadCounter_Minutes = akt.GetTexts(id).DownloadCounter_Minutes
-        DownloadCounter_Seconds = akt.GetTexts(id).DownloadCounter_Seconds
-        DestinationPathIsEmpty = akt.GetTexts(id).DestinationPathIsEmpty
-        DestinationPathDoesNotExists = akt.GetTexts(id).DestinationPathDoesNotExists
-        FileDownloadComplete = akt.GetTexts(id).FileDownloadComplete
-        DownloadFailed = akt.GetTexts(id).DownloadFailed
-        ValidateExit = akt.GetTexts(id).ValidateExit
-        ErrorMessagePleaseCheckYourInternetConnection = akt.GetTexts(id).ErrorMessagePleaseCheckYourInternetConnection
-        ErrorMessageFileIsInUse = akt.GetTexts(id).ErrorMessageFileIsInUse
-        ErrorMessageFileExists = akt.GetTexts(id).ErrorMessageFileExists
-        ErrorMessageNoWriteAccess = akt.GetTexts(id).ErrorMessageNoWriteAccess
+        DownloadCounter_Of = service.GetTexts(id).DownloadCounter_Of
+        DownloadCounter_Downloaded = service.GetTexts(id).DownloadCounter_Downloaded
+        DownloadCounter_Minutes = service.GetTexts(id).DownloadCounter_Minutes
+        DownloadCounter_Seconds = service.GetTexts(id).DownloadCounter_Seconds
+        DestinationPathIsEmpty = service.GetTexts(id).DestinationPathIsEmpty
+        DestinationPathDoesNotExists = service.GetTexts(id).DestinationPathDoesNotExists
+        FileDownloadComplete = service.GetTexts(id).FileDownloadComplete
+        DownloadFailed = service.GetTexts(id).DownloadFailed
+        ValidateExit = service.GetTexts(id).ValidateExit
+        ErrorMessagePleaseCheckYourInternetConnection = service.GetTexts(id).ErrorMessagePleaseCheckYourInternetConnection
+        ErrorMessageFileIsInUse = service.GetTexts(id).ErrorMessageFileIsInUse
+        ErrorMessageFileExists = service.GetTexts(id).ErrorMessageFileExists
+        ErrorMessageNoWriteAccess = service.GetTexts(id).ErrorMessageNoWriteAccess
         Dim toolTip1 As New ToolTip()
 
         ' Set up the delays for the ToolTip.
@@ -123,39 +123,35 @@ Public Class Form1
         toolTip1.ShowAlways = True
 
         ' Set up the ToolTip text for the buttons and the progress bar.
-        toolTip1.SetToolTip(Me.btn_download, akt.GetTexts(id).ToolTipMainScreenDownloadButton)
-        toolTip1.SetToolTip(Me.btn_cancel, akt.GetTexts(id).ToolTipMainScreenCancelButton)
+        toolTip1.SetToolTip(Me.btn_download, service.GetTexts(id).ToolTipMainScreenDownloadButton)
+        toolTip1.SetToolTip(Me.btn_cancel, service.GetTexts(id).ToolTipMainScreenCancelButton)
 
-        toolTip1.SetToolTip(Me.ProgressBar, akt.GetTexts(id).ToolTipMainScreenProgressbar)
+        toolTip1.SetToolTip(Me.ProgressBar, service.GetTexts(id).ToolTipMainScreenProgressbar)
 
     End Sub
 
     Public Sub geturlpic()
 
-        Dim percent As Integer
+        Dim service As New WebServiceSoapClient.WebService
 
-        Dim akt As New WebServiceSoapClient.WebService
+        For Each language In service.GetTotalLanguage
+            If language.Language = selectedlanguage Then
+                LoadImageFromUrl(language.ImagePath, picture_center)
 
-        percent = 5
+                selectedlanguageid = language.Id
 
-        For Each vl In akt.GetTotalLanguage
-            If vl.Language = selectedlanguage Then
-                LoadImageFromUrl(vl.ImagePath, picture_center)
+                GuideUrl = language.GuideUrl
 
-                selectedlanguageid = vl.Id
-
-                GuideUrl = vl.GuideUrl
-
-                ButtonDownloadEnabled = vl.ButtonDownloadEnabled
-                ButtonDownloadDisabled = vl.ButtonDownloadDisabled
-                ButtonDownloadHover = vl.ButtonDownloadHover
+                ButtonDownloadEnabled = language.ButtonDownloadEnabled
+                ButtonDownloadDisabled = language.ButtonDownloadDisabled
+                ButtonDownloadHover = language.ButtonDownloadHover
 
                 btn_download.Image = LoadImageFromUrlbinaryreturn(ButtonDownloadEnabled)
-                loadtexts(vl.Id)
+                loadtexts(language.Id)
 
-                getfiletodownload(vl.Id)
+                getfiletodownload(language.Id)
 
-                dolog(vl.Id)
+                dolog(language.Id)
             End If
 
         Next
@@ -164,9 +160,9 @@ Public Class Form1
 
     Public Sub dolog(ByVal id)
 
-        Dim akt As New WebServiceSoapClient.WebService
+        Dim service As New WebServiceSoapClient.WebService
 
-        akt.SetLog(DistributorSite.ToString, id, filetodownload.ToString, System.Globalization.RegionInfo.CurrentRegion.ToString)
+        service.SetLog(DistributorSite, id, filetodownload, System.Globalization.RegionInfo.CurrentRegion.ToString)
 
     End Sub
 
@@ -201,14 +197,14 @@ Public Class Form1
 
     Public Sub getfiletodownload(ByVal ID)
 
-        Dim akt As New WebServiceSoapClient.WebService
+        Dim service As New WebServiceSoapClient.WebService
 
-        Dim usselectarray = akt.GetFiles(ID).USSelectArray
+        Dim usselectarray = service.GetFiles(ID).USSelectArray
         If (usselectarray.Contains(System.Globalization.RegionInfo.CurrentRegion.ToString)) Then
 
-            filetodownload = akt.GetFiles(ID).USfile.ToString
+            filetodownload = service.GetFiles(ID).USfile.ToString
         Else
-            filetodownload = akt.GetFiles(ID).EMEAfile.ToString
+            filetodownload = service.GetFiles(ID).EMEAfile.ToString
         End If
     End Sub
 
@@ -237,9 +233,9 @@ Public Class Form1
     Public Sub thread_download()
 
         _Downloader = New webdownloader
-        completeform.completefile = (filelocation + GetFileNameFromURL(filetodownload).ToString)
+        completeform.completefile = (filelocation + GetFileNameFromURL(filetodownload))
         completeform.completepath = filelocation
-        _Downloader.DownloadFileWithProgress(filetodownload, filelocation + GetFileNameFromURL(filetodownload).ToString)
+        _Downloader.DownloadFileWithProgress(filetodownload, filelocation + GetFileNameFromURL(filetodownload))
     End Sub
     Private Function GetFileNameFromURL(ByVal URL As String) As String
 
@@ -319,11 +315,7 @@ Public Class Form1
             Return
         End If
         timer_sec = ProgressBar.Maximum / timer_sec - timer_count
-        Dim tsp As TimeSpan
-
-        Dim a1 = Now
-        Dim a2 = a1.AddSeconds(timer_sec)
-        tsp = a2.Subtract(Now)
+        Dim tsp As TimeSpan = Now.AddSeconds(timer_sec).Subtract(Now)
 
         lbltime.Text = "" + DownloadCounter_Minutes + ": " + tsp.Minutes.ToString + " " + DownloadCounter_Seconds + ": " + tsp.Seconds.ToString
 
@@ -379,9 +371,9 @@ Public Class Form1
 
     Private Sub btn_download_mouseclick(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_download.MouseClick
 
-        If verifywriteaccess(filelocation) = True And Not start_thread_download.IsAlive And checkpath() = "" And IsConnectionAvailable(1) And Not FileInUse(filelocation + GetFileNameFromURL(filetodownload).ToString) Then
-            If IO.File.Exists(filelocation + GetFileNameFromURL(filetodownload).ToString) Then
-                IO.File.Delete(filelocation + GetFileNameFromURL(filetodownload).ToString)
+        If verifywriteaccess(filelocation) = True And Not start_thread_download.IsAlive And checkpath() = "" And IsConnectionAvailable(1) And Not FileInUse(filelocation + GetFileNameFromURL(filetodownload)) Then
+            If IO.File.Exists(filelocation + GetFileNameFromURL(filetodownload)) Then
+                IO.File.Delete(filelocation + GetFileNameFromURL(filetodownload))
             End If
             btn_download.Image = LoadImageFromUrlbinaryreturn(ButtonDownloadDisabled)
             btn_download.Enabled = False
@@ -401,11 +393,11 @@ Public Class Form1
                 Application.Exit()
             End If
 
-            If (Not check And FileInUse(filelocation + GetFileNameFromURL(filetodownload).ToString)) Then
+            If (Not check And FileInUse(filelocation + GetFileNameFromURL(filetodownload))) Then
                 MsgBox(ErrorMessageFileIsInUse)
                 check = True
             End If
-            If Not check And IO.File.Exists(filelocation + GetFileNameFromURL(filetodownload).ToString) Then
+            If Not check And IO.File.Exists(filelocation + GetFileNameFromURL(filetodownload)) Then
                 MsgBox(ErrorMessageFileExists)
                 check = True
             End If

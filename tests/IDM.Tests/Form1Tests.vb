@@ -14,7 +14,7 @@ Public Class Form1Tests
         Directory.CreateDirectory(folder)
         Form1.filelocation = folder
         Form1.test = 1
-        Form1.clo = False
+        Form1.closehandled = False
         webdownloader.filedone = False
     End Sub
 
@@ -126,7 +126,7 @@ Public Class Form1Tests
                 Dim main As Form1 = MainWindow("English")
                 Dim dialogs As List(Of String) = Stand.AnswerDialogs(DialogResult.OK)
                 Stand.Raise(main, "btn_cancel_mouseclick")
-                Assert.True(Form1.clo)
+                Assert.True(Form1.closehandled)
                 Assert.Empty(dialogs)
             End Sub)
     End Sub
@@ -141,7 +141,7 @@ Public Class Form1Tests
                 Dim dialogs As List(Of String) = Stand.AnswerDialogs(DialogResult.OK)
                 Stand.Raise(main, "btn_cancel_mouseclick")
                 Assert.Equal({"Do you want to stop the download and quit?"}, dialogs)
-                Assert.True(Form1.clo)
+                Assert.True(Form1.closehandled)
                 Assert.True(webdownloader.filedone)
                 Assert.True(CType(GetType(Form1).GetField("start_thread_download", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(main), Thread).Join(5000))
             End Sub)
